@@ -81,6 +81,7 @@ Partial Class frmThumbnail
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
         Me.Name = "frmThumbnail"
         Me.ShowInTaskbar = False
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.Manual
         Me.Text = "frmThumbnail"
         Me.pnlBorder.ResumeLayout(False)
         Me.pnlInner.ResumeLayout(False)
