@@ -57,9 +57,10 @@ Public Class frmTaskbar
         ElseIf sTitle = "" Then
           'Do nothing
 
+        ElseIf oNewList.Keys.Contains(sTitle) Then
+          ' Windows are keyed by title, so a second process with a title already listed is left out.
+
         ElseIf oWindowList.Keys.Contains(sTitle) Then
-          ' Windows are keyed by title. Two processes with one title make Add throw, so the whole
-          ' tick is logged and skipped.
           oNewList.Add(sTitle, oWindowList(sTitle))
           ' The key orders buttons by process id. For example, id 42 with title "Notepad" gives
           ' "00042-Notepad". Ids over five digits sort as text, so "100000" comes before "20000".
@@ -104,6 +105,9 @@ Public Class frmTaskbar
       End If
 
       If bRefresh Then
+        For Each sKey In oWindowList.Keys
+          If Not oNewList.Keys.Contains(sKey) Then oWindowList(sKey).Dispose()
+        Next
         oWindowList = oNewList
         pnlWindows.Controls.Clear()
 
@@ -196,15 +200,15 @@ Public Class frmTaskbar
   End Function
 
   ''' <summary>
-  ''' All channels are scaled down only when red exceeds the largest of iMax, green and blue. For
-  ''' example, (200,50,50) with 100 becomes (100,25,25).
+  ''' All channels are scaled down only when the largest of red, green and blue exceeds iMax, so
+  ''' that it becomes iMax. For example, (200,50,50) with 100 becomes (100,25,25).
   ''' </summary>
   Private Function Darken(ByVal oColor As Color, ByVal iMax As Integer) As Color
     Try
       Dim iLargest As Integer = oColor.R
 
-      If oColor.G > iMax Then iMax = oColor.G
-      If oColor.B > iMax Then iMax = oColor.B
+      If oColor.G > iLargest Then iLargest = oColor.G
+      If oColor.B > iLargest Then iLargest = oColor.B
 
       If iLargest > iMax Then
         Dim dMult As Double

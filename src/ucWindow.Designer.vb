@@ -9,6 +9,8 @@ Partial Class ucWindow
             If disposing AndAlso components IsNot Nothing Then
                 components.Dispose()
             End If
+            If disposing AndAlso picIcon.Image IsNot Nothing Then picIcon.Image.Dispose()
+            If disposing AndAlso oIcon IsNot Nothing Then oIcon.Dispose()
         Finally
             MyBase.Dispose(disposing)
         End Try

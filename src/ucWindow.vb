@@ -65,7 +65,7 @@ Public Class ucWindow
         ' Activates by the title read from the process at click time, not by the stored Title.
         Try : AppActivate(ProcessID.MainWindowTitle)
 
-        Catch ex As Exception : Throw New Exception(sModule & "." & System.Reflection.MethodInfo.GetCurrentMethod.Name & ":" & ex.Message, ex)
+        Catch ex As Exception : frmSettings.EL.LogMessage(New ErrorLog.ErrorDetail(ErrorLog.LogStates.Error, ex.Message, "", sModule & "." & System.Reflection.MethodBase.GetCurrentMethod.Name, ex))
 
         End Try
 

@@ -39,14 +39,23 @@ Public Class JobTests
         Assert.Equal(oProcess.MainWindowTitle, oWindow.lblText.Text)
         Assert.Same(oProcess, oWindow.ProcessID)
         Assert.Equal(oProcess.MainWindowHandle.ToInt32, oWindow.HWnd)
+
+        ' Under Mono every process shares this one's title: the tick lists it once.
+        Invoke(oForms.frmTaskbar, "timRefresh_Tick", Nothing, EventArgs.Empty)
+
+        Dim oTitles = oForms.frmTaskbar.pnlWindows.Controls.Cast(Of ucWindow).Select(Function(oButton) oButton.Title).ToList
+        Assert.Contains(oWindow.Title, oTitles)
+        Assert.Equal(oTitles.Distinct.Count, oTitles.Count)
     End Sub
 
     <Fact>
-    Public Sub ClickOnUnknownTitleRaisesClickError()
+    Public Sub ClickOnUnknownTitleLogsClickError()
         Dim oWindow As New ucWindow(Process.GetCurrentProcess)
 
-        Dim oError = Assert.Throws(Of TargetInvocationException)(Function() Invoke(oWindow, "OnClick", EventArgs.Empty))
-        Assert.StartsWith("ucWindow.ucWindow_Click:", oError.InnerException.Message)
+        Invoke(oWindow, "OnClick", EventArgs.Empty)
+
+        Dim oList As ListView = oForms.frmSettings.EL.Controls.OfType(Of ListView).Single
+        Assert.Contains(oList.Items.Cast(Of ListViewItem), Function(oItem) oItem.SubItems(3).Text = "ucWindow.ucWindow_Click")
     End Sub
 
     <Fact>
@@ -99,10 +108,10 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub DarkenKeepsColourWhoseRedIsNotLargest()
-        For Each oColour In {Color.FromArgb(100, 50, 50), Color.FromArgb(150, 200, 50), Color.FromArgb(150, 50, 200)}
-            Assert.Equal(oColour, Invoke(oForms.frmTaskbar, "Darken", oColour, 100))
-        Next
+    Public Sub DarkenCapsLargestChannel()
+        Assert.Equal(Color.FromArgb(100, 50, 50), Invoke(oForms.frmTaskbar, "Darken", Color.FromArgb(100, 50, 50), 100))
+        Assert.Equal(Color.FromArgb(75, 100, 25), Invoke(oForms.frmTaskbar, "Darken", Color.FromArgb(150, 200, 50), 100))
+        Assert.Equal(Color.FromArgb(75, 25, 100), Invoke(oForms.frmTaskbar, "Darken", Color.FromArgb(150, 50, 200), 100))
     End Sub
 
     <Fact>
