@@ -85,7 +85,7 @@ Public Class frmTaskbar
           iHWnd = CAPI.FindWindow(Nothing, sKey)
           If iHWnd Then
             oNewList.Add(sKey, oWindowList(sKey))
-            oTitles.Add(oWindowList(sKey).ProcessID.Id.ToString("00000") & "-" & sKey, sKey)
+            oTitles.Add(oWindowList(sKey).Process.Id.ToString("00000") & "-" & sKey, sKey)
           End If
         End If
       Next

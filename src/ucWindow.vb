@@ -10,7 +10,7 @@ Public Class ucWindow
 
     Public Event MouseLeft(ByVal oWindow As ucWindow)
 
-    Public ProcessID As Process
+    Public Process As Process
 
     Public Title As String
 
@@ -26,7 +26,7 @@ Public Class ucWindow
 
         Try : InitializeComponent()
 
-            ProcessID = oProcess 'store for activation (click)
+            Process = oProcess 'store for activation (click)
             lblText.Text = oProcess.MainWindowTitle 'display title
             Title = lblText.Text
             HWnd = oProcess.MainWindowHandle
@@ -63,7 +63,7 @@ Public Class ucWindow
     Private Sub ucWindow_Click(sender As Object, e As EventArgs) Handles Me.Click, picIcon.Click, lblText.Click
 
         ' Activates by the title read from the process at click time, not by the stored Title.
-        Try : AppActivate(ProcessID.MainWindowTitle)
+        Try : AppActivate(Process.MainWindowTitle)
 
         Catch ex As Exception : frmSettings.EL.LogMessage(New ErrorLog.ErrorDetail(ErrorLog.LogStates.Error, ex.Message, "", sModule & "." & System.Reflection.MethodBase.GetCurrentMethod.Name, ex))
 

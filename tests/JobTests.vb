@@ -37,7 +37,7 @@ Public Class JobTests
         Dim oWindow As New ucWindow(oProcess)
 
         Assert.Equal(oProcess.MainWindowTitle, oWindow.lblText.Text)
-        Assert.Same(oProcess, oWindow.ProcessID)
+        Assert.Same(oProcess, oWindow.Process)
         Assert.Equal(oProcess.MainWindowHandle.ToInt32, oWindow.HWnd)
 
         ' Under Mono every process shares this one's title: the tick lists it once.
