@@ -31,7 +31,7 @@ Public Class frmTaskbar
     End Try
   End Sub
 
-  Private Sub frmTaskbar_Closing(sender As Object, e As EventArgs) Handles cmdExit.Click
+  Private Sub cmdExit_Click(sender As Object, e As EventArgs) Handles cmdExit.Click
     ' This second call removes the bar so the reserved strip is freed before End.
     RegisterBar(iDockedEdge)
 
