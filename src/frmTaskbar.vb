@@ -174,30 +174,29 @@ Public Class frmTaskbar
     End Try
   End Sub
 
-  Private Function CheckColours()
+  Private Sub CheckColours()
     Try
       Dim oSettings As New Windows.UI.ViewManagement.UISettings
       Dim oColour As Windows.UI.Color = oSettings.GetColorValue(Windows.UI.ViewManagement.UIColorType.Accent)
 
       If oColour <> oAccentColour Then
         oAccentColour = oColour
-        Dim nC As Color = Color.FromArgb(oColour.A, oColour.R, oColour.G, oColour.B)
+        Dim oAccent As Color = Color.FromArgb(oColour.A, oColour.R, oColour.G, oColour.B)
 
-        Dim iBright As Integer = oColour.R
-        Dim oNew As Color = Darken(nC, 100)
+        Dim oNew As Color = Darken(oAccent, 100)
 
         Me.BackColor = oNew
         frmThumbnail.pnlBorder.BackColor = oNew
         cmdExit.BackColor = oNew
         For Each oWindow In oWindowList.Values
-          oWindow.pnlBottom.BackColor = nC
+          oWindow.pnlBottom.BackColor = oAccent
         Next
       End If
 
     Catch ex As Exception
       frmSettings.EL.LogMessage(New ErrorLog.ErrorDetail(ErrorLog.LogStates.Error, ex.Message, "", sModule & "." & System.Reflection.MethodBase.GetCurrentMethod.Name, ex))
     End Try
-  End Function
+  End Sub
 
   ''' <summary>
   ''' All channels are scaled down only when the largest of red, green and blue exceeds iMax, so
