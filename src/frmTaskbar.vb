@@ -282,16 +282,15 @@ Public Class frmTaskbar
       SHAppBarMessage(ABMsg.ABM_QUERYPOS, oData)
 
       ' The shell may shift the rectangle during QUERYPOS, so the side facing the screen centre is
-      ' reset to the bar's own thickness. The numbers are the shell's edge codes: 0 left, 1 top, 2
-      ' right, 3 bottom.
+      ' reset to the bar's own thickness.
       Select Case oData.uEdge
-        Case 0
+        Case ABEdge.ABE_LEFT
           oData.rc.right = oData.rc.left + Me.Size.Width
-        Case 2
+        Case ABEdge.ABE_RIGHT
           oData.rc.left = oData.rc.right - Me.Size.Width
-        Case 1
+        Case ABEdge.ABE_TOP
           oData.rc.bottom = oData.rc.top + Me.Size.Height
-        Case 3
+        Case ABEdge.ABE_BOTTOM
           oData.rc.top = oData.rc.bottom - Me.Size.Height
       End Select
 
