@@ -162,8 +162,7 @@ Public Class frmTaskbar
     Try
       oDWM = New Dwm.Thumbnail(frmThumbnail, hWnd)
 
-      Dim oLocation As New Point
-      oLocation = frmThumbnail.pnlInner.Location
+      Dim oLocation As Point = frmThumbnail.pnlInner.Location
       ' With the designer values, pnlInner at (3,3) plus padding 3 puts the preview at (6,6).
       oLocation.Offset(frmThumbnail.pnlBorder.Padding.All, frmThumbnail.pnlBorder.Padding.All)
       oDWM.SetDestinationRectangle(New Rectangle(oLocation, frmThumbnail.picThumbnail.Size))
@@ -233,7 +232,7 @@ Public Class frmTaskbar
         uCallBack = RegisterWindowMessage("AppBarMessage")
         oData.uCallbackMessage = uCallBack
 
-        Dim uResult As UInteger = SHAppBarMessage(ABMsg.ABM_NEW, oData)
+        SHAppBarMessage(ABMsg.ABM_NEW, oData)
         bBarRegistered = True
         ABSetPos(iEdge)
         iDockedEdge = iEdge
